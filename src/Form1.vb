@@ -78,7 +78,7 @@ Public Class Form1
         Dim clsAU As New AutoUpdate
         ' End terminates the process at once, without FormClosing, when the update check returns
         ' True.
-        If clsAU.CheckForUpdates(Me.CommandLine) Then
+        If clsAU.CheckUpdateAndMaybeStartIt(Me.CommandLine) Then
             End
         End If
     End Sub

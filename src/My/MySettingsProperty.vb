@@ -1,0 +1,13 @@
+Namespace My
+
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()> _
+    Friend Module MySettingsProperty
+
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")> _
+        Friend ReadOnly Property Settings() As Global.PendriveReminder.My.MySettings
+            Get
+                Return Global.PendriveReminder.My.MySettings.Default
+            End Get
+        End Property
+    End Module
+End Namespace
