@@ -101,7 +101,7 @@ Public Class Form1
                         FormDriveInfo.TxtDriveInfo.Text &= "File System: " & .DriveFormat.ToString & Environment.NewLine
                         ' 1048576 is 1024² and 1073741824 is 1024³. Int truncates, so
                         ' 8,004,829,184 bytes shows as 7634 MB and 7.46 GB.
-                        FormDriveInfo.TxtDriveInfo.Text &= "Size: " & Int(.TotalSize.ToString / 1048576) & " MB MB.(" & FormatNumber((.TotalSize / 1073741824), 2) & " GB)." & Environment.NewLine
+                        FormDriveInfo.TxtDriveInfo.Text &= "Size: " & Int(.TotalSize.ToString / 1048576) & " MB.(" & FormatNumber((.TotalSize / 1073741824), 2) & " GB)." & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Used Space: " & Int((.TotalSize - .AvailableFreeSpace) / 1048576) & " MB.(" & FormatNumber(((.TotalSize - .AvailableFreeSpace) / 1073741824), 2) & " GB)." & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Free Space: " & Int(.AvailableFreeSpace.ToString / 1048576) & " MB.(" & FormatNumber((.AvailableFreeSpace / 1073741824), 2) & " GB)." & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Machine Name:" & System.Environment.MachineName & Environment.NewLine
@@ -125,9 +125,9 @@ Public Class Form1
                 LineaActId = OSRConfig.ReadLine.ToString
                 LineaActId = OSRConfig.ReadLine.ToString
                 ' Config.xml is read by line position, not as XML. The version sits on the fourth
-                ' line, between a 9-character prefix and a 10-character suffix. For example, a
-                ' 21-character line gives the 2 characters at positions 10 and 11.
-                Contad = Mid(LineaActId, 10, Len(LineaActId) - 19)
+                ' line, between a 9-character prefix and a 10-character suffix. For example,
+                ' "<Version>1.1</Version>" gives "1.1", read with its dot removed.
+                Contad = Replace(Mid(LineaActId, 10, Len(LineaActId) - 19), ".", "")
                 ' Contad is the version with the dot removed, so 11 means 1.1 and anything lower
                 ' is upgraded first.
                 If Contad < 11 Then        ' Versió inferior a la 1.1
@@ -842,9 +842,9 @@ Public Class Form1
                 If DR = DialogResult.OK Then
                     ' This assigns the form's public Ruta field, since no local is declared here.
                     Ruta = .FileName
-                    ' Only files on the stick are accepted, checked by the first letter of the
-                    ' chosen path.
-                    If Mid(Ruta, 1, 1) <> Drive Then
+                    ' Only files on the stick are accepted, checked by the drive and colon at the
+                    ' start of the chosen path.
+                    If Mid(Ruta, 1, 2) <> Drive & ":" Then
                         MsgBox("The file must be in the drive " & Drive & ":\", MsgBoxStyle.OkOnly, Application.ProductName)
                         Exit Sub
                     End If

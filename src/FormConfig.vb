@@ -245,10 +245,11 @@ Public Class FormConfig
     End Sub
 
     ''' <summary>
-    ''' The interval global changes only on Click, not on ValueChanged.
+    ''' The interval global changes whenever the value changes in the open dialog: arrow clicks
+    ''' and arrow keys. The designer's value, set while the form is built, is not taken.
     ''' </summary>
-    Private Sub SelMin1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelMin1.Click
-        NotificationInterval = Convert.ToInt32(SelMin1.Value)
+    Private Sub SelMin1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelMin1.ValueChanged
+        If Me.Visible Then NotificationInterval = Convert.ToInt32(SelMin1.Value)
     End Sub
 
     ''' <summary>

@@ -21,7 +21,9 @@ for dir in "/:" '/:\'; do
   while mountpoint -q "$dir"; do umount "$dir"; done
   mount --bind "$stick" "$dir"
 done
-cp -r "$here"/src/bin/Debug/net48/. "$stick"/
+# The program is copied over; the stick's own Config.xml, once there, is kept.
+find "$here"/src/bin/Debug/net48 -mindepth 1 -maxdepth 1 ! -name Config.xml -exec cp -r {} "$stick"/ \;
+cp -n "$here"/src/bin/Debug/net48/Config.xml "$stick"/
 [ -n "${STICK_NO_START:-}" ] && exit 0
 cd "/:"
 export MONO_IOMAP=all
