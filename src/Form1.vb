@@ -21,9 +21,14 @@ Public Class Form1
         MyBase.WndProc(m)
     End Sub
     Private esFormControlMenu As Boolean = False
+    Private Carregat As Boolean = False
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Linia As String
+        ' The form loads once. Mono raises Load again when ShowInTaskbar (Ocultar, Restaurar)
+        ' recreates the window.
+        If Carregat Then Exit Sub
+        Carregat = True
         ' The tray icon and the window are swapped: only one of them is shown at a time.
         Me.NotifyIcon1.Visible = False
         ErrorEnBotoApp = False
@@ -613,9 +618,9 @@ Public Class Form1
         ElseIf e.CloseReason = CloseReason.ApplicationExitCall Then
             Application.Exit()
         Else
-            If e.CloseReason = CloseReason.WindowsShutDown Then
-                ' Cancelling during WindowsShutDown keeps the form open, and Windows treats this
-                ' as the application declining to end the session.
+            If e.CloseReason = CloseReason.WindowsShutDown And BlockShutdown = 1 Then
+                ' With Block Shutdown set, cancelling during WindowsShutDown keeps the form open,
+                ' and Windows treats this as the application declining to end the session.
                 e.Cancel = True
             Else
                 e.Cancel = False
@@ -626,7 +631,7 @@ Public Class Form1
 
     Private Sub NotifyIcon1_BalloonTipClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClicked
         Select Case Mode
-            Case "alarm", "repeat"
+            Case "alarm", "repeat", "countdown"
                 If NotificationInterval > 0 Then
                     ' Switching to "repeat" matters because "alarm" compares with the time of day.
                     ' That test stays true after the target time and would fire on every tick. For
@@ -635,7 +640,6 @@ Public Class Form1
                     SegsRestants += NotificationInterval * 60
                     Timer1.Enabled = True
                 End If
-            Case "countdown"
         End Select
     End Sub
     Private Sub NotifyIcon1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseDoubleClick

@@ -5,7 +5,8 @@
 # directory "/:" (file access through "/:/...", and the program's own path stays "/:/...", which
 # a symlink would not keep) and on the directory "/:\" (so Mono's DriveInfo lists a ready drive
 # "/:\"). It copies the built program into FOLDER and starts it
-# as `mono /:/PendriveReminder.exe` from "/:", under Xvfb where no DISPLAY is set.
+# as `mono /:/PendriveReminder.exe` from "/:", under Xvfb (with openbox, the window manager
+# that minimizes and restores) where no DISPLAY is set.
 # Taking the stick out: umount "/:" && rmdir "/:".
 # Usage: stubs/stick.sh [FOLDER] [-- program arguments]; STICK_NO_START=1 only makes the stick.
 set -euo pipefail
@@ -31,5 +32,6 @@ if [ -z "${DISPLAY:-}" ]; then
   Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &
   export DISPLAY=:99
   sleep 1
+  openbox >/dev/null 2>&1 &
 fi
 exec mono /:/PendriveReminder.exe "$@"

@@ -43,11 +43,7 @@ Public Class LauncherTests
         Assert.Equal(path, f.Button1.Tag)
         Assert.Equal("", f.Button1.Text)
         f.Button1.PerformClick()
-        Dim waited = 0
-        While Not File.Exists(path & ".ran") AndAlso waited < 50
-            Threading.Thread.Sleep(100) : waited += 1
-        End While
-        Assert.True(File.Exists(path & ".ran"))
+        Assert.True(WaitFor(Function() File.Exists(path & ".ran"), 5))
 
         f.ButTreure.PerformClick()
         f.Button1.PerformClick()

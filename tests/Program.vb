@@ -10,8 +10,17 @@ Module Program
 
     ''' <summary>Module state of a fresh start; then Form1 is shown, which runs Form1_Load.</summary>
     Public Function StartForm1() As Form1
-        PendriveReminder.My.MyProject.Forms.Form1 = Nothing
-        PendriveReminder.My.MyProject.Forms.FormConfig = Nothing
+        ' The last run's forms are left hidden and stopped, not disposed: Mono may still have
+        ' window events queued for them.
+        Dim last = PendriveReminder.My.MyProject.Forms.m_Form1
+        If last IsNot Nothing Then
+            last.Timer1.Enabled = False : last.Timer2.Enabled = False : last.Timer3.Enabled = False
+            last.NotifyIcon1.Visible = False
+            last.Hide()
+        End If
+        If PendriveReminder.My.MyProject.Forms.m_FormConfig IsNot Nothing Then PendriveReminder.My.MyProject.Forms.m_FormConfig.Hide()
+        PendriveReminder.My.MyProject.Forms.m_Form1 = Nothing
+        PendriveReminder.My.MyProject.Forms.m_FormConfig = Nothing
         NotificationInterval = 5 : BlockShutdown = "1" : EnableRecent = 1 : MaxAccessos = 25
         ShortcutsXML = New String(24) {} : ShortcutsGlobal = New String(24) {} : ComparaShortcutsGlobal = New String(24) {}
         ContXML = 0 : ContLNK = 0 : ContGlobal = 0 : LastDrive = Nothing
@@ -40,6 +49,16 @@ Module Program
             action()
         End Using
         Return texts
+    End Function
+
+    ''' <summary>Lets the program's timers run until condition holds or seconds pass.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), seconds As Integer) As Boolean
+        Dim until = Now.AddSeconds(seconds)
+        While Not condition() AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Return condition()
     End Function
 
     Public Function Answering(reply As DialogResult, action As Action) As List(Of String)

@@ -16,7 +16,11 @@ if [ -z "${DISPLAY:-}" ]; then
   xvfb=$!
   export DISPLAY=:98
   sleep 1
+  openbox >/dev/null 2>&1 &
+  sleep 1
 fi
+export USERPROFILE=$stick/Recent
+mkdir -p "$USERPROFILE"
 cd "/:"
 set +e
 MONO_IOMAP=all mono /:/xunit.console.exe /:/PendriveReminder.Tests.dll -noappdomain -parallel none -noshadow "$@" | tee "$stick/xunit.log"
