@@ -16,6 +16,7 @@ if [ $# -gt 0 ] && [ "$1" != "--" ]; then stick=$1; shift; fi
 [ "${1:-}" = "--" ] && shift
 mkdir -p "$stick"
 stick=$(cd "$stick" && pwd)
+for project in src stubs/UpdateServer stubs/Autoupdate; do dotnet build "$here/$project" -nologo -v q >/dev/null; done
 for dir in "/:" '/:\'; do
   if [ -L "$dir" ]; then rm "$dir"; fi
   mkdir -p "$dir"
@@ -26,6 +27,20 @@ done
 find "$here"/src/bin/Debug/net48 -mindepth 1 -maxdepth 1 ! -name Config.xml -exec cp -r {} "$stick"/ \;
 cp -n "$here"/src/bin/Debug/net48/Config.xml "$stick"/
 [ -n "${STICK_NO_START:-}" ] && exit 0
+# The update server stand-in serves UPDATE_SITE (update.dat at UPDATE_VERSION, and the agent
+# stand-in as Autoupdate.exe) on 127.0.0.1:UPDATE_PORT; http_proxy points the program at it.
+site=${UPDATE_SITE:-$HOME/pendrive-update}
+mkdir -p "$site"
+cp "$here"/stubs/Autoupdate/bin/Debug/net48/Autoupdate.exe "$site"/
+printf '%s|update.zip' "${UPDATE_VERSION:-2.0.0}" > "$site/update.dat"
+port=${UPDATE_PORT:-8750}
+mono "$here"/stubs/UpdateServer/bin/Debug/net48/UpdateServer.exe "$site" "$port" &
+server=$!
+trap 'kill $server' EXIT
+export http_proxy=http://127.0.0.1:$port
+# The Windows Recent folder stand-in: the program watches %USERPROFILE% on an OS it does not know.
+export USERPROFILE=${USERPROFILE:-$HOME/pendrive-recent}
+mkdir -p "$USERPROFILE"
 cd "/:"
 export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
@@ -34,4 +49,4 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
   openbox >/dev/null 2>&1 &
 fi
-exec mono /:/PendriveReminder.exe "$@"
+mono /:/PendriveReminder.exe "$@"
