@@ -286,9 +286,9 @@ Public Class Form1
                                 If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3, 10).ToString).AddDays(1) >= Today Then
                                     ShortcutsXML(ContXML) = Linea
                                     ContXML += 1
-                                    ' The loop stops once MaxAccessos + 1 entries are stored,
-                                    ' which is 26 for a limit of 25.
-                                    If ContXML = MaxAccessos + 1 Then Exit Do
+                                    ' The loop stops once MaxAccessos entries are stored, the
+                                    ' slots that ShortcutsXML has.
+                                    If ContXML = MaxAccessos Then Exit Do
                                 Else
                                     If ContLNK > 0 Then ContLNK -= 1
                                 End If
@@ -300,7 +300,7 @@ Public Class Form1
                                 If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3, 10).ToString).AddDays(1) >= Today Then
                                     ShortcutsXML(ContXML) = Linea
                                     ContXML += 1
-                                    If ContXML = MaxAccessos + 1 Then Exit Do
+                                    If ContXML = MaxAccessos Then Exit Do
                                 Else
                                     If ContLNK > 0 Then ContLNK -= 1
                                 End If
@@ -525,9 +525,9 @@ Public Class Form1
         End If
     End Sub
     Private Function CalGuardarXML() As Boolean
-        ' Length is the array size, not ContGlobal. A path that matches no Case ends the function
+        ' Selects on the number of stored entries. A path that matches no Case ends the function
         ' with the default False.
-        Select Case ShortcutsGlobal.Length
+        Select Case ContGlobal
             Case 0
                 Return False
             Case 1
@@ -582,7 +582,7 @@ Public Class Form1
             Select Case File2
                 Case "fil"
                     ContextMenuStrip1.Items.Add(Drive & ":" & Mid(ShortcutsGlobal(ContMenu).ToString, 1, _
-                    ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?")), Icon.ExtractAssociatedIcon(FileJa).ToBitmap)
+                    ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?")), Icon.ExtractAssociatedIcon(Drive & ":" & FileJa).ToBitmap)
                 Case Else
                     ContextMenuStrip1.Items.Add(Drive & ":" & Mid(ShortcutsGlobal(ContMenu).ToString, 1, _
                     ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?")), ContextMenuStrip1.ImageList.Images(1))

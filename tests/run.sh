@@ -9,7 +9,7 @@ stick=$(mktemp -d)
 STICK_NO_START=1 bash "$top/stubs/stick.sh" "$stick"
 cp -r "$top"/tests/bin/Debug/net48/. "$stick"/
 cp -r "$HOME"/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. "$stick"/
-cleanup() { cd /; umount -l "/:" '/:\'; rmdir "/:"; [ -z "${xvfb:-}" ] || kill "$xvfb"; }
+cleanup() { cd /; umount -l "/:" '/:\'; rmdir "/:"; rm -rf "$stick"; [ -z "${xvfb:-}" ] || kill "$xvfb"; }
 trap cleanup EXIT
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :98 -screen 0 1024x768x24 >/dev/null 2>&1 &
@@ -23,10 +23,13 @@ export USERPROFILE=$stick/Recent
 mkdir -p "$USERPROFILE"
 cd "/:"
 set +e
-MONO_IOMAP=all mono /:/xunit.console.exe /:/PendriveReminder.Tests.dll -noappdomain -parallel none -noshadow "$@" | tee "$stick/xunit.log"
+MONO_IOMAP=all timeout 600 mono /:/xunit.console.exe /:/PendriveReminder.Tests.dll -noappdomain -parallel none -noshadow "$@" | tee "$stick/xunit.log"
 rc=${PIPESTATUS[0]}
 set -e
-summary=$(grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$stick/xunit.log" | tail -1)
+summary=$(grep -oE 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+, Skipped: [0-9]+' "$stick/xunit.log" | tail -1) || {
+  echo "0 passed, 1 failed (the runner ended before its summary)"
+  exit 1
+}
 read -r total errors failed skipped <<<"$(echo "$summary" | grep -oE '[0-9]+' | tr '\n' ' ')"
 echo "${total:-0} tests: $(( ${total:-0} - ${failed:-0} - ${skipped:-0} )) passed, $(( ${failed:-0} + ${errors:-0} )) failed"
 exit $rc
