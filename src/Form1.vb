@@ -616,7 +616,8 @@ Public Class Form1
             Me.WindowState = FormWindowState.Minimized
             e.Cancel = True
         ElseIf e.CloseReason = CloseReason.ApplicationExitCall Then
-            Application.Exit()
+            ' Application.Exit is already closing the forms. Calling it again from here recursed
+            ' until the stack overflowed under Mono.
         Else
             If e.CloseReason = CloseReason.WindowsShutDown And BlockShutdown = 1 Then
                 ' With Block Shutdown set, cancelling during WindowsShutDown keeps the form open,

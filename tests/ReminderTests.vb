@@ -56,6 +56,14 @@ Public Class ReminderTests
     End Sub
 
     <Fact>
+    Public Sub FileExitClosesTheProgram()
+        Dim f = StartForm1()
+        f.ExitToolStripMenuItem1.PerformClick()
+        Assert.True(WaitFor(Function() f.IsDisposed OrElse Not f.Visible, 3))
+        Assert.DoesNotContain(f, Application.OpenForms.Cast(Of Form)())
+    End Sub
+
+    <Fact>
     Public Sub ShutdownCloseIsCancelledOnlyWithBlockShutdown()
         Dim f = StartForm1()
         BlockShutdown = "1"
