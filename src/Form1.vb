@@ -596,9 +596,7 @@ Public Class Form1
             Case "Explore Drive"
                 Process.Start(Drive & ":\")
             Case "Open Pendrive Reminder"
-                Me.Show()
-                Me.WindowState = FormWindowState.Normal
-                Me.NotifyIcon1.Visible = False
+                Call Restaurar()
             Case Else
                 Try
                     ' The item text is the full path, so it is started directly. A failure only
@@ -780,9 +778,7 @@ Public Class Form1
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
-        Me.Show()
-        Me.WindowState = FormWindowState.Normal
-        Me.NotifyIcon1.Visible = False
+        Call Restaurar()
     End Sub
 
     Private Sub ExitToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem1.Click

@@ -61,6 +61,7 @@ Public Class ReminderTests
         f.ExitToolStripMenuItem1.PerformClick()
         Assert.True(WaitFor(Function() f.IsDisposed OrElse Not f.Visible, 3))
         Assert.DoesNotContain(f, Application.OpenForms.Cast(Of Form)())
+        Application.DoEvents()
     End Sub
 
     <Fact>
