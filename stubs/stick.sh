@@ -20,7 +20,7 @@ for project in src stubs/UpdateServer stubs/Autoupdate; do dotnet build "$here/$
 for dir in "/:" '/:\'; do
   if [ -L "$dir" ]; then rm "$dir"; fi
   mkdir -p "$dir"
-  while mountpoint -q "$dir"; do umount "$dir"; done
+  while mountpoint -q "$dir"; do umount -l "$dir"; done
   mount --bind "$stick" "$dir"
 done
 # The program is copied over; the stick's own Config.xml, once there, is kept.
@@ -41,12 +41,12 @@ export http_proxy=http://127.0.0.1:$port
 # The Windows Recent folder stand-in: the program watches %USERPROFILE% on an OS it does not know.
 export USERPROFILE=${USERPROFILE:-$HOME/pendrive-recent}
 mkdir -p "$USERPROFILE"
-cd "/:"
-export MONO_IOMAP=all
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &
   export DISPLAY=:99
   sleep 1
   openbox >/dev/null 2>&1 &
 fi
+cd "/:"
+export MONO_IOMAP=all
 mono /:/PendriveReminder.exe "$@"
