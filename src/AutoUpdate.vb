@@ -23,7 +23,7 @@ Public Class AutoUpdate
         CommandLine = Replace(Microsoft.VisualBasic.Command(), controlText, "") 'get the command line, removing the String we put
         If InStr(Microsoft.VisualBasic.Command, controlText) > 0 Then ' this can only mean one thing, we got the control Strings in the command line! So we are running after a successful update.
             Try 'at this point we can safely delete the auto-updater if it's sitting there...
-                File.Delete(Application.StartupPath & "\" & "autoupdate.exe")
+                File.Delete(Application.StartupPath & "\" & "Autoupdate.exe")
             Catch ex As Exception
             End Try
             MsgBox("The program is up to date.")
