@@ -7,7 +7,7 @@
 # "/:\"). It copies the built program into FOLDER and starts it
 # as `mono /:/PendriveReminder.exe` from "/:", under Xvfb (with openbox, the window manager
 # that minimizes and restores) where no DISPLAY is set.
-# Taking the stick out: umount "/:" && rmdir "/:".
+# Taking the stick out: umount -l "/:" && rmdir "/:".
 # Usage: stubs/stick.sh [FOLDER] [-- program arguments]; STICK_NO_START=1 only makes the stick.
 set -euo pipefail
 here=$(cd "$(dirname "$0")/.." && pwd)
