@@ -16,7 +16,7 @@ if [ $# -gt 0 ] && [ "$1" != "--" ]; then stick=$1; shift; fi
 [ "${1:-}" = "--" ] && shift
 mkdir -p "$stick"
 stick=$(cd "$stick" && pwd)
-for project in src stubs/UpdateServer stubs/Autoupdate; do dotnet build "$here/$project" -nologo -v q >/dev/null; done
+dotnet build "$here/src" -nologo -v q >/dev/null
 for dir in "/:" '/:\'; do
   if [ -L "$dir" ]; then rm "$dir"; fi
   mkdir -p "$dir"
@@ -27,6 +27,7 @@ done
 find "$here"/src/bin/Debug/net48 -mindepth 1 -maxdepth 1 ! -name Config.xml -exec cp -r {} "$stick"/ \;
 cp -n "$here"/src/bin/Debug/net48/Config.xml "$stick"/
 [ -n "${STICK_NO_START:-}" ] && exit 0
+for project in stubs/UpdateServer stubs/Autoupdate; do dotnet build "$here/$project" -nologo -v q >/dev/null; done
 # The update server stand-in serves UPDATE_SITE (update.dat at UPDATE_VERSION, and the agent
 # stand-in as Autoupdate.exe) on 127.0.0.1:UPDATE_PORT; http_proxy points the program at it.
 site=${UPDATE_SITE:-$HOME/pendrive-update}
