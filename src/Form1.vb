@@ -280,10 +280,10 @@ Public Class Form1
                     Select Case FormatLinea
                         Case "fil"
                             If File.Exists(Drive & ":" & Mid(Linea, 1, Linea.LastIndexOf("*?"))) Then
-                                ' The date starts right after "?*". Its first 10 characters are
+                                ' The date starts right after "?*" and runs to the end. It is
                                 ' parsed with the current culture, and only entries dated
                                 ' yesterday or today are kept.
-                                If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3, 10).ToString).AddDays(1) >= Today Then
+                                If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3).ToString).AddDays(1) >= Today Then
                                     ShortcutsXML(ContXML) = Linea
                                     ContXML += 1
                                     ' The loop stops once MaxAccessos entries are stored, the
@@ -297,7 +297,7 @@ Public Class Form1
                             End If
                         Case "dir"
                             If Directory.Exists(Drive & ":" & Mid(Linea, 1, Linea.LastIndexOf("*?"))) Then
-                                If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3, 10).ToString).AddDays(1) >= Today Then
+                                If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3).ToString).AddDays(1) >= Today Then
                                     ShortcutsXML(ContXML) = Linea
                                     ContXML += 1
                                     If ContXML = MaxAccessos Then Exit Do
@@ -432,7 +432,7 @@ Public Class Form1
                 ' ------ També retorna la data de modificació si l'objecte( directori / fitxer ) no existeix:
                 If Directory.Exists(objLnkBefore.TargetPath).ToString Then       ' Directory.Exists --> True , False
                     ' The last-access time is stored as a string in the current culture.
-                    ' CarregaPathsXML later reads its first 10 characters back as the date.
+                    ' CarregaPathsXML later reads it back as the date.
                     ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath.ToString)    ' Es mostra la última de modificació de dir.
                     Select Case Mode
                         Case "inici"

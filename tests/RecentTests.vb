@@ -78,6 +78,21 @@ Public Class RecentTests
     End Sub
 
     <Fact>
+    Public Sub AtStartAnEntryDatedInTheUsersDateFormatIsKept()
+        Dim a = Doc("a.txt")
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        ' fr-BE writes the date as dd-MM-yy, so the date and time run past ten characters.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-BE")
+        Try
+            StoreShortcuts(a)
+            Assert.Empty(Answering(DialogResult.OK, Sub() StartForm1()))
+            Assert.Equal({a}, MenuFiles(PendriveReminder.My.MyProject.Forms.Form1))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewShortcutDuringTheRunJoinsAnEmptyListAndAFullOneDropsItsOldest()
         Dim f = StartForm1()
         f.ButOK.PerformClick()
