@@ -177,7 +177,7 @@ Public Class FormConfig
             IO.File.SetAttributes(My.Application.Info.DirectoryPath.ToString() & "\Shortcuts.xml", IO.FileAttributes.Normal)
             objwriter1.Close()
         Catch
-
+            MsgBox("Error: " & Err.Description)
         End Try
     End Sub
 

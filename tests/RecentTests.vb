@@ -93,6 +93,16 @@ Public Class RecentTests
     End Sub
 
     <Fact>
+    Public Sub ShortcutsXmlThatCannotBeWrittenIsReported()
+        Directory.CreateDirectory(Root & "/Shortcuts.xml")
+        Try
+            Assert.StartsWith("Error: ", Assert.Single(Answering(DialogResult.OK, Sub() StartForm1())))
+        Finally
+            Directory.Delete(Root & "/Shortcuts.xml")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub NewShortcutDuringTheRunJoinsAnEmptyListAndAFullOneDropsItsOldest()
         Dim f = StartForm1()
         f.ButOK.PerformClick()
