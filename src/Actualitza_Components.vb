@@ -29,6 +29,7 @@ Module Actualitza_Components
                 FitxerXML.Close()
             End If
         Catch ex As Exception
+            If FitxerXML IsNot Nothing Then FitxerXML.Close()
             MsgBox("Error in module: CarregaConfigActualitzacio10_11" & Err.Description, MsgBoxStyle.Critical, Application.ProductName)
             Exit Sub
         End Try

@@ -240,6 +240,7 @@ Public Class Form1
                 OSRConfig.Close()
             End If
         Catch Ex As Exception
+            If OSRConfig IsNot Nothing Then OSRConfig.Close()
             MsgBox("Error in module: CarregaConfig. " & Err.Description, MsgBoxStyle.Critical, Application.ProductName)
         End Try
         ' MaxAccessos is set to 25 above, so after a successful read the array keeps its size.
@@ -317,6 +318,7 @@ Public Class Form1
                 ContGlobal = ContXML
             End If
         Catch Ex As Exception
+            If OSRConfig IsNot Nothing Then OSRConfig.Close()
             MsgBox("Error in module: CarregaPathsXML" & Err.Description, MsgBoxStyle.Critical, Application.ProductName)
         End Try
     End Sub
