@@ -875,7 +875,8 @@ Public Class Form1
                             MsgBoxStyle.YesNo, Application.ProductName) = vbYes Then
                             Me.Button1.Text = "?"
                             Me.Button1.Image = Nothing
-                            Me.Tag = Nothing
+                            Me.Button1.Tag = Nothing
+                            Me.ToolTip1.SetToolTip(Button1, "")
                         End If
                     End If
                 End Try

@@ -214,12 +214,13 @@ Public Class FormConfig
             objWriter.WriteLine(contenidoautorun)
             objWriter.Flush()
             objWriter.Close()
-            ' The file is hidden only after it is closed. If any step fails, the catch swallows
-            ' the error and no message is shown.
+            ' The file is hidden only after it is closed. If any step fails, the error is shown
+            ' instead of the success message.
             File.SetAttributes(Drive & ":\Autorun.inf", FileAttributes.Hidden)
             MsgBox("Autorun succesfully installed!", MsgBoxStyle.OkOnly, Application.ProductName)
 
         Catch
+            MsgBox("Error: " & Err.Description)
         End Try
     End Sub
 

@@ -71,6 +71,7 @@ Public Class FormDriveInfo
         drawBrush.Color = Color.Black
 
         g.DrawString("Total: " & FormatNumber(EspaiTotalMB / 1024, 2) & " GB.", pieFont, drawBrush, 130, 60)
+        drawPen.Dispose() : drawBrush.Dispose() : pieFont.Dispose()
 
     End Sub
 
