@@ -89,6 +89,7 @@ Public Class RecentTests
             Assert.Equal({a}, MenuFiles(PendriveReminder.My.MyProject.Forms.Form1))
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
+            File.Delete(Root & "/Shortcuts.xml")
         End Try
     End Sub
 
