@@ -81,7 +81,7 @@ Public Class RecentTests
     Public Sub AtStartAnEntryDatedInTheUsersDateFormatIsKept()
         Dim a = Doc("a.txt")
         Dim culture = Threading.Thread.CurrentThread.CurrentCulture
-        ' fr-BE writes the date as dd-MM-yy, so the date and time run past ten characters.
+        ' fr-BE writes dd-MM-yy, so the first ten characters of the date and time are no date.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-BE")
         Try
             StoreShortcuts(a)
