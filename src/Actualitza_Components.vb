@@ -4,8 +4,8 @@ Module Actualitza_Components
         'Carrega la configuració del fitxer XML
         Dim FitxerXML As StreamReader = Nothing
         Try
-            If File.Exists(My.Application.Info.DirectoryPath.ToString & "\Config.xml") Then
-                FitxerXML = New StreamReader(My.Application.Info.DirectoryPath.ToString & "\Config.xml")
+            If File.Exists(My.Application.Info.DirectoryPath & "\Config.xml") Then
+                FitxerXML = New StreamReader(My.Application.Info.DirectoryPath & "\Config.xml")
                 Dim linia As String
                 linia = FitxerXML.ReadLine.ToString
                 linia = FitxerXML.ReadLine.ToString()

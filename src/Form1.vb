@@ -99,16 +99,16 @@ Public Class Form1
             Veure = Veure & Unitat.Name & ", "
             With Unitat
                 If .IsReady Then
-                    If .Name.ToString = Drive & ":\" Then
-                        FormDriveInfo.TxtDriveInfo.Text = "Drive: " & .Name.ToString & Environment.NewLine
-                        FormDriveInfo.TxtDriveInfo.Text &= "Volume Label: " & .VolumeLabel.ToString & Environment.NewLine
+                    If .Name = Drive & ":\" Then
+                        FormDriveInfo.TxtDriveInfo.Text = "Drive: " & .Name & Environment.NewLine
+                        FormDriveInfo.TxtDriveInfo.Text &= "Volume Label: " & .VolumeLabel & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Drive Type: " & .DriveType.ToString & Environment.NewLine
-                        FormDriveInfo.TxtDriveInfo.Text &= "File System: " & .DriveFormat.ToString & Environment.NewLine
+                        FormDriveInfo.TxtDriveInfo.Text &= "File System: " & .DriveFormat & Environment.NewLine
                         ' 1048576 is 1024² and 1073741824 is 1024³. Int truncates, so
                         ' 8,004,829,184 bytes shows as 7634 MB and 7.46 GB.
-                        FormDriveInfo.TxtDriveInfo.Text &= "Size: " & Int(.TotalSize.ToString / 1048576) & " MB.(" & FormatNumber((.TotalSize / 1073741824), 2) & " GB)." & Environment.NewLine
+                        FormDriveInfo.TxtDriveInfo.Text &= "Size: " & Int(.TotalSize / 1048576) & " MB.(" & FormatNumber((.TotalSize / 1073741824), 2) & " GB)." & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Used Space: " & Int((.TotalSize - .AvailableFreeSpace) / 1048576) & " MB.(" & FormatNumber(((.TotalSize - .AvailableFreeSpace) / 1073741824), 2) & " GB)." & Environment.NewLine
-                        FormDriveInfo.TxtDriveInfo.Text &= "Free Space: " & Int(.AvailableFreeSpace.ToString / 1048576) & " MB.(" & FormatNumber((.AvailableFreeSpace / 1073741824), 2) & " GB)." & Environment.NewLine
+                        FormDriveInfo.TxtDriveInfo.Text &= "Free Space: " & Int(.AvailableFreeSpace / 1048576) & " MB.(" & FormatNumber((.AvailableFreeSpace / 1073741824), 2) & " GB)." & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Machine Name:" & System.Environment.MachineName & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "OS: " & SistOpe & Environment.NewLine
                         Veure = Veure.TrimEnd(" ", ",")
@@ -123,8 +123,8 @@ Public Class Form1
         Dim LineaActId As String
         Dim Contad As Integer
         Try
-            If System.IO.File.Exists(My.Application.Info.DirectoryPath.ToString & "\Config.xml") Then
-                OSRConfig = New StreamReader(My.Application.Info.DirectoryPath.ToString & "\Config.xml")
+            If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\Config.xml") Then
+                OSRConfig = New StreamReader(My.Application.Info.DirectoryPath & "\Config.xml")
                 LineaActId = OSRConfig.ReadLine.ToString
                 LineaActId = OSRConfig.ReadLine.ToString
                 LineaActId = OSRConfig.ReadLine.ToString
@@ -259,8 +259,8 @@ Public Class Form1
         LineaActId = ""
         Linea = ""
         Try
-            If System.IO.File.Exists(My.Application.Info.DirectoryPath.ToString & "\Shortcuts.xml") Then
-                OSRConfig = New StreamReader(My.Application.Info.DirectoryPath.ToString & "\Shortcuts.xml")
+            If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\Shortcuts.xml") Then
+                OSRConfig = New StreamReader(My.Application.Info.DirectoryPath & "\Shortcuts.xml")
                 LineaActId = OSRConfig.ReadLine.ToString
                 LineaActId = OSRConfig.ReadLine.ToString
                 Do While Not OSRConfig.EndOfStream
@@ -284,7 +284,7 @@ Public Class Form1
                                 ' The date starts right after "?*" and runs to the end. It is
                                 ' parsed with the current culture, and only entries dated
                                 ' yesterday or today are kept.
-                                If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3).ToString).AddDays(1) >= Today Then
+                                If CDate(Mid(Linea, Linea.LastIndexOf("?*") + 3)).AddDays(1) >= Today Then
                                     ShortcutsXML(ContXML) = Linea
                                     ContXML += 1
                                     ' The loop stops once MaxAccessos entries are stored, the
@@ -298,7 +298,7 @@ Public Class Form1
                             End If
                         Case "dir"
                             If Directory.Exists(Drive & ":" & Mid(Linea, 1, Linea.LastIndexOf("*?"))) Then
-                                If CDate(Mid(Linea, Linea.ToString.LastIndexOf("?*") + 3).ToString).AddDays(1) >= Today Then
+                                If CDate(Mid(Linea, Linea.LastIndexOf("?*") + 3)).AddDays(1) >= Today Then
                                     ShortcutsXML(ContXML) = Linea
                                     ContXML += 1
                                     If ContXML = MaxAccessos Then Exit Do
@@ -423,7 +423,7 @@ Public Class Form1
             objLnkBefore = objOSWS1Before.CreateShortcut(file_name)
             ' Recent-folder shortcuts that point at the root of this drive or of the last stored
             ' drive are deleted rather than listed.
-            If objLnkBefore.TargetPath.ToString = Drive & ":\" Or objLnkBefore.TargetPath.ToString = LastDrive & ":\" Then        ' Elimina els accessos a directori arrel de la unitat que es va treure ( o que actualment es troba desada)
+            If objLnkBefore.TargetPath = Drive & ":\" Or objLnkBefore.TargetPath = LastDrive & ":\" Then        ' Elimina els accessos a directori arrel de la unitat que es va treure ( o que actualment es troba desada)
                 File.Delete(file_name)
                 objOSWS1Before = Nothing
                 objLnkBefore = Nothing
@@ -432,10 +432,10 @@ Public Class Form1
             If Mid(objLnkBefore.TargetPath, 1, 3) = Drive & ":\" Then
                 ' ------ Si el fitxer DIRECTORI existeix retorna la data de modificació de l'objecte( directori / fitxer): Aquí la dir.
                 ' ------ També retorna la data de modificació si l'objecte( directori / fitxer ) no existeix:
-                If Directory.Exists(objLnkBefore.TargetPath).ToString Then       ' Directory.Exists --> True , False
+                If Directory.Exists(objLnkBefore.TargetPath) Then       ' Directory.Exists --> True , False
                     ' The last-access time is stored as a string in the current culture.
                     ' CarregaPathsXML later reads it back as the date.
-                    ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath.ToString)    ' Es mostra la última de modificació de dir.
+                    ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath)    ' Es mostra la última de modificació de dir.
                     Select Case Mode
                         Case "inici"
                             ' At start-up only targets accessed within the last 15 days are added.
@@ -482,8 +482,8 @@ Public Class Form1
                 Else
                     Select Case Mode
                         Case "inici"
-                            If File.Exists(objLnkBefore.TargetPath).ToString Then       ' Ha de ser obligatòriament True però sense "By Ref"
-                                ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath.ToString)    ' Es mostra la última de modificació del fitxer.
+                            If File.Exists(objLnkBefore.TargetPath) Then       ' Ha de ser obligatòriament True però sense "By Ref"
+                                ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath)    ' Es mostra la última de modificació del fitxer.
                                 If File.GetLastAccessTime(objLnkBefore.TargetPath).AddDays(15) >= Today Then
                                     If Not Comprova_si_lnk_ja_existeix(objLnkBefore.TargetPath) Then
                                         If ContGlobal = MaxAccessos Then
@@ -497,8 +497,8 @@ Public Class Form1
                                 End If
                             End If
                         Case "auto"
-                            If File.Exists(objLnkBefore.TargetPath).ToString Then       ' Ha de ser obligatòriament True però sense "By Ref"
-                                ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath.ToString)    ' Es mostra la última de modificació del fitxer.
+                            If File.Exists(objLnkBefore.TargetPath) Then       ' Ha de ser obligatòriament True però sense "By Ref"
+                                ObjecteDataUltimAcces = File.GetLastAccessTime(objLnkBefore.TargetPath)    ' Es mostra la última de modificació del fitxer.
                                 If Not Comprova_si_lnk_ja_existeix(objLnkBefore.TargetPath) Then
                                     If ContGlobal = MaxAccessos Then
                                         Actualitza_Matriu()
@@ -533,9 +533,9 @@ Public Class Form1
             Case 0
                 Return False
             Case 1
-                If ShortcutsGlobal(0).ToString = ComparaShortcutsGlobal(0).ToString Then Return True
+                If ShortcutsGlobal(0) = ComparaShortcutsGlobal(0) Then Return True
             Case Else
-                If ShortcutsGlobal(0).ToString = ComparaShortcutsGlobal(0).ToString And ShortcutsGlobal(1).ToString = ComparaShortcutsGlobal(1).ToString Then Return True
+                If ShortcutsGlobal(0) = ComparaShortcutsGlobal(0) And ShortcutsGlobal(1) = ComparaShortcutsGlobal(1) Then Return True
         End Select
     End Function
     Private Sub Actualitza_Matriu()
@@ -559,7 +559,7 @@ Public Class Form1
             ContadCA += 1
             ' The current drive letter is added back so the stored relative path can be compared
             ' with a full shortcut target.
-            fSp1 = Drive & ":" & Mid(fSp.ToString, 1, fSp.ToString.LastIndexOf("*?"))
+            fSp1 = Drive & ":" & Mid(fSp, 1, fSp.LastIndexOf("*?"))
             If fSp1 = aDirecte Then Return True
         Next
         Return False
@@ -579,15 +579,15 @@ Public Class Form1
         ContextMenuStrip1.Items.Add(New System.Windows.Forms.ToolStripSeparator)
 
         For ContMenu = 0 To ContGlobal - 1
-            FileJa = Mid(ShortcutsGlobal(ContMenu).ToString, 1, ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?"))
-            File2 = Mid(ShortcutsGlobal(ContMenu).ToString, ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?") + 3, 3)
+            FileJa = Mid(ShortcutsGlobal(ContMenu), 1, ShortcutsGlobal(ContMenu).LastIndexOf("*?"))
+            File2 = Mid(ShortcutsGlobal(ContMenu), ShortcutsGlobal(ContMenu).LastIndexOf("*?") + 3, 3)
             Select Case File2
                 Case "fil"
-                    ContextMenuStrip1.Items.Add(Drive & ":" & Mid(ShortcutsGlobal(ContMenu).ToString, 1, _
-                    ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?")), Icon.ExtractAssociatedIcon(Drive & ":" & FileJa).ToBitmap)
+                    ContextMenuStrip1.Items.Add(Drive & ":" & Mid(ShortcutsGlobal(ContMenu), 1, _
+                    ShortcutsGlobal(ContMenu).LastIndexOf("*?")), Icon.ExtractAssociatedIcon(Drive & ":" & FileJa).ToBitmap)
                 Case Else
-                    ContextMenuStrip1.Items.Add(Drive & ":" & Mid(ShortcutsGlobal(ContMenu).ToString, 1, _
-                    ShortcutsGlobal(ContMenu).ToString.LastIndexOf("*?")), ContextMenuStrip1.ImageList.Images(1))
+                    ContextMenuStrip1.Items.Add(Drive & ":" & Mid(ShortcutsGlobal(ContMenu), 1, _
+                    ShortcutsGlobal(ContMenu).LastIndexOf("*?")), ContextMenuStrip1.ImageList.Images(1))
             End Select
         Next
     End Sub
@@ -675,7 +675,7 @@ Public Class Form1
             Call Ocultar()
             ' Timer1 ticks every 1000 ms and removes one second per tick. For example, 1 h 30 min
             ' is 3600 + 1800 = 5400 seconds. The most is 23*3600 + 59*60 = 86340.
-            SegsRestants = (SelHora2.Value.ToString * 3600) + (SelMin2.Value.ToString * 60)
+            SegsRestants = (SelHora2.Value * 3600) + (SelMin2.Value * 60)
             Timer1.Enabled = True
             Mode = "countdown"
         End If
@@ -703,7 +703,7 @@ Public Class Form1
             Case "alarm"
                 ' The alarm fires on the first tick at or after HH:MM:00. A time already past,
                 ' such as 08:00 set at 09:00, fires at once rather than the next day.
-                If TimeOfDay = TimeSerial(SelHora1.Value.ToString, SelMin1.Value.ToString, 0) Or TimeOfDay > TimeSerial(SelHora1.Value.ToString, SelMin1.Value.ToString, 0) Then
+                If TimeOfDay = TimeSerial(SelHora1.Value, SelMin1.Value, 0) Or TimeOfDay > TimeSerial(SelHora1.Value, SelMin1.Value, 0) Then
                     NotifyIcon1.ShowBalloonTip(5000, "Pendrive Reminder!", "Don't forget to remove drive " & Mid(Application.ExecutablePath, 1, 1) & ":" & vbCr & "Click here to nudge you again in " & NotificationInterval & " minutes.", ToolTipIcon.Info)
                     Timer1.Enabled = False
                 End If

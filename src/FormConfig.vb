@@ -49,7 +49,7 @@ Public Class FormConfig
 
             ' Append False replaces the whole file on every save. The file lives next to the
             ' executable.
-            objWriter = New System.IO.StreamWriter((My.Application.Info.DirectoryPath.ToString() & "\Config.xml"), False)
+            objWriter = New System.IO.StreamWriter((My.Application.Info.DirectoryPath & "\Config.xml"), False)
             objWriter.WriteLine("<?xml version=""1.0"" encoding=""utf-8"" ?>")
             objWriter.WriteLine("<Parameters>")
             objWriter.WriteLine("<DocName>Config</DocName>")
@@ -139,7 +139,7 @@ Public Class FormConfig
             objWriter.Flush()
             ' This resets attributes such as hidden or read-only on the file while it is still
             ' open.
-            IO.File.SetAttributes(My.Application.Info.DirectoryPath.ToString() & "\Config.xml", IO.FileAttributes.Normal)
+            IO.File.SetAttributes(My.Application.Info.DirectoryPath & "\Config.xml", IO.FileAttributes.Normal)
             objWriter.Close()
 
 
@@ -162,7 +162,7 @@ Public Class FormConfig
     Sub GuardaPathsXML()
         Dim objwriter1 As System.IO.StreamWriter = Nothing
         Try
-            objwriter1 = New System.IO.StreamWriter((My.Application.Info.DirectoryPath.ToString() & "\Shortcuts.xml"), False)
+            objwriter1 = New System.IO.StreamWriter((My.Application.Info.DirectoryPath & "\Shortcuts.xml"), False)
             objwriter1.WriteLine("<?xml version=""1.0"" encoding=""utf-8"" ?>")
             objwriter1.WriteLine("<Paths>")
 
@@ -174,7 +174,7 @@ Public Class FormConfig
             Next
             objwriter1.WriteLine("</Paths>")
             objwriter1.Flush()
-            IO.File.SetAttributes(My.Application.Info.DirectoryPath.ToString() & "\Shortcuts.xml", IO.FileAttributes.Normal)
+            IO.File.SetAttributes(My.Application.Info.DirectoryPath & "\Shortcuts.xml", IO.FileAttributes.Normal)
             objwriter1.Close()
         Catch
             MsgBox("Error: " & Err.Description)
@@ -184,7 +184,7 @@ Public Class FormConfig
     Private Sub ButAutorun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButAutorun.Click
         ' Mid(..., 3) removes the drive letter and colon, so "E:\Tools" becomes "\Tools". The
         ' autorun paths then stay root-relative whatever letter the stick gets.
-        Dim PathDir As String = Mid(My.Application.Info.DirectoryPath.ToString, 3)
+        Dim PathDir As String = Mid(My.Application.Info.DirectoryPath, 3)
         Dim Res As MsgBoxResult
 
         ' Drive holds just the letter, because ":" is appended wherever it is used. For example,
