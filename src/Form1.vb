@@ -133,9 +133,9 @@ Public Class Form1
                 ' line, between a 9-character prefix and a 10-character suffix. For example,
                 ' "<Version>1.1</Version>" gives "1.1", read with its dot removed.
                 Contad = Replace(Mid(LineaActId, 10, Len(LineaActId) - 19), ".", "")
-                ' Contad is the version with the dot removed, so 11 means 1.1 and anything lower
-                ' is upgraded first.
-                If Contad < 11 Then        ' Versió inferior a la 1.1
+                ' Contad is the version with the dot removed, so ConfigVersion (11) means 1.1 and
+                ' anything lower is upgraded first.
+                If Contad < ConfigVersion Then        ' Versió inferior a la 1.1
                     OSRConfig.Close()
                     MsgBox("Going to UpdateModule: Updating Config.xml...", MsgBoxStyle.OkOnly, Application.ProductName)
                     Actualitza_Components.CarregaConfigActualitzacio10_11()
