@@ -23,7 +23,7 @@ Module Actualitza_Components
                     FormConfig.ChkEnableRecentFiles.Checked = True
                 End If
                 linia = Trim(FitxerXML.ReadLine.ToString())
-                MaxAccessos = CInt(25)
+                MaxAccessos = 25
                 linia = Trim(FitxerXML.ReadLine.ToString())
                 Language = Mid(linia, 11, Len(linia) - 21)  '<Language>catalan</Language>
                 FitxerXML.Close()

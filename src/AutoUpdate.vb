@@ -9,13 +9,11 @@ Public Class AutoUpdate
     Public Function CheckUpdateAndMaybeStartIt(ByRef CommandLine As String) As Boolean
         Const controlText As String = "&**#@!" 'nonimaginable text to split main program and auto-updater original orders
         Const infoFile As String = "update.dat" 'the name of the updateinfo file in the other side
-        Dim AutoUpdaterName As String 'the name of this program
 
         Dim OriginalLink As String        'the link of the repository in WWW for the auto-updater program
         Dim OriginalAutoUpdateLink As String        'the link of the repository in WWW for the auto-updater info file
 
         Dim controlText2 As String
-        AutoUpdaterName = System.Reflection.Assembly.GetEntryAssembly.GetName.Name
 
         OriginalLink = "http://www.updates.example/Arxius/Autoupdate/Agent"
         OriginalAutoUpdateLink = "http://www.updates.example/Arxius/Autoupdate/PendriveReminder/"

@@ -94,9 +94,7 @@ Public Class Form1
         ' the scan.
         On Error Resume Next
         Dim Unitat As System.IO.DriveInfo
-        Dim Veure As String = ""
         For Each Unitat In System.IO.DriveInfo.GetDrives()
-            Veure = Veure & Unitat.Name & ", "
             With Unitat
                 If .IsReady Then
                     If .Name = Drive & ":\" Then
@@ -111,7 +109,6 @@ Public Class Form1
                         FormDriveInfo.TxtDriveInfo.Text &= "Free Space: " & Int(.AvailableFreeSpace / 1048576) & " MB.(" & FormatNumber((.AvailableFreeSpace / 1073741824), 2) & " GB)." & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "Machine Name:" & System.Environment.MachineName & Environment.NewLine
                         FormDriveInfo.TxtDriveInfo.Text &= "OS: " & SistOpe & Environment.NewLine
-                        Veure = Veure.TrimEnd(" ", ",")
                         EspaiTotalMB = .TotalSize / 1048576
                         EspaiUsatMB = (.TotalSize - .AvailableFreeSpace) / 1048576
                     End If
@@ -377,14 +374,9 @@ Public Class Form1
         ' Add files.
         Dim dir_info As New System.IO.DirectoryInfo(directory_name)
         Dim file_info As System.IO.FileInfo
-        Dim one_file As String
-        Dim en_mig As Boolean = False
-        Dim ContRecent As Integer = 1
         Try
             If Mode = "inici" Then
-                Recent_Files = dir_info.GetFiles
-                ' Only .lnk files are processed. The earlier unfiltered call is replaced straight
-                ' away.
+                ' Only .lnk files are processed.
                 Recent_Files = dir_info.GetFiles("*.lnk")
                 Sort(Recent_Files, New clsCompareFileInfo)
                 For Each file_info In Recent_Files
@@ -392,7 +384,6 @@ Public Class Form1
                 Next file_info
             End If
             If Mode = "auto" Then
-                Recent_Files = dir_info.GetFiles
                 Recent_Files = dir_info.GetFiles("*.lnk")
                 Sort(Recent_Files, New clsCompareFileInfo)
                 ' Only the first one or two shortcuts of the sorted list are checked on each tick.
@@ -652,7 +643,7 @@ Public Class Form1
     End Sub
 
     Private Sub Restaurar()
-        Me.WindowState() = FormWindowState.Normal
+        Me.WindowState = FormWindowState.Normal
         Me.NotifyIcon1.Visible = False
         Me.ShowInTaskbar = True
         Me.Show()
@@ -751,7 +742,7 @@ Public Class Form1
         ' The title scrolls one character per tick. With Cont 3 and i 2 it shows the text from
         ' character 3 followed by the first 2 characters. It restarts when Cont reaches the length
         ' of Info.
-        Me.Text = Mid(Info, (Cont), Len(Info)) & Mid(Info, 1, i)
+        Me.Text = Mid(Info, Cont, Len(Info)) & Mid(Info, 1, i)
         i += 1
         Cont += 1
     End Sub
@@ -840,8 +831,7 @@ Public Class Form1
                 .Multiselect = False
                 .ReadOnlyChecked = True
                 .ValidateNames = True
-                Dim DR As New DialogResult
-                DR = .ShowDialog()
+                Dim DR As DialogResult = .ShowDialog()
                 If DR = DialogResult.OK Then
                     ' This assigns the form's public Ruta field, since no local is declared here.
                     Ruta = .FileName

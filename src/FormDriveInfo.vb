@@ -12,7 +12,6 @@ Public Class FormDriveInfo
 
 
         Dim g As Graphics = e.Graphics
-        Dim drawPen As New Pen(Color.Black, 1)
         Dim drawBrush As New SolidBrush(Color.Azure)
         Dim pieFont As New Font("Arial", 7, FontStyle.Regular)
 
@@ -71,7 +70,7 @@ Public Class FormDriveInfo
         drawBrush.Color = Color.Black
 
         g.DrawString("Total: " & FormatNumber(EspaiTotalMB / 1024, 2) & " GB.", pieFont, drawBrush, 130, 60)
-        drawPen.Dispose() : drawBrush.Dispose() : pieFont.Dispose()
+        drawBrush.Dispose() : pieFont.Dispose()
 
     End Sub
 
