@@ -44,7 +44,7 @@ Public Class FormDriveInfo
 
 
         ' Draw pie. (Set start angle to 0 degrees and sweep angle to 360 degrees.)
-        g.FillPie(drawBrush, rectPie, 0, 360)
+        g.FillPie(drawBrush, rectPie, 0, LlargariaTotal)
 
         drawBrush.Color = Color.Magenta
         g.FillPie(drawBrush, rectPie, 0, GradesLliures)
